@@ -54,8 +54,7 @@ Partial Class frmRepair
         '
         'frmRepair
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 15.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 16)
         Me.BackColor = System.Drawing.Color.White
         Me.ClientSize = New System.Drawing.Size(508, 392)
         Me.Controls.Add(Me.btnRepair)
