@@ -9,7 +9,6 @@ Public Enum eBackgroundImagePosition
 End Enum
 
 Public Enum eColorSchemePart
-    None
     ItemText
     PanelBorder
     PanelText
