@@ -24,7 +24,11 @@ Public Class InstanceRunning
     Public Shared Function prevInstance() As Boolean
         Dim current As Process = Process.GetCurrentProcess
         For Each other As Process In Process.GetProcesses
-            If other.Id <> current.Id AndAlso (other.ProcessName = current.ProcessName OrElse RunsUnderMono(other, current.ProcessName & ".exe")) Then Return True
+            Try
+                If other.Id <> current.Id AndAlso (other.ProcessName = current.ProcessName OrElse RunsUnderMono(other, current.ProcessName & ".exe")) Then Return True
+            Catch
+                ' A process that ends while the list is read can't be asked for its name.
+            End Try
         Next
         Return False
     End Function
