@@ -24,6 +24,19 @@ Module Module4
     End Sub
 
     ''' <summary>
+    ''' Shows the icon that iconInfo names ({file, index}, the file's environment variables expanded) as
+    ''' the item's image, appended to the image list; with no icon the item shows none.
+    ''' </summary>
+    Public Sub ShowItemIcon(ByVal item As ListViewItem, ByVal ImageListName As ImageList, ByVal iconInfo() As String)
+        Dim winIcon As Icon = VMPCL.MyClsIcon.ExtractIcons(Environment.ExpandEnvironmentVariables(iconInfo(0)), CInt(iconInfo(1)))
+        item.ImageIndex = -1
+        If winIcon IsNot Nothing Then
+            ImageListName.Images.Add(winIcon)
+            item.ImageIndex = ImageListName.Images.Count - 1
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Writes every item's checked state back, so unchanged items are rewritten too.
     ''' </summary>
     Public Sub SetDesktopSystemIcon(ByVal ListViewName As ListView)

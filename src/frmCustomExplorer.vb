@@ -17,13 +17,7 @@ Public Class frmCustomExplorer
     Private Sub ShowIcons()
         ILDrive.Images.Clear()
         For Each item As ListViewItem In livDrive.Items
-            Dim iconInfo() As String = CurrentIcon(item.Text)
-            Dim winIcon As Icon = MyClsIcon.ExtractIcons(Environment.ExpandEnvironmentVariables(iconInfo(0)), CInt(iconInfo(1)))
-            item.ImageIndex = -1
-            If winIcon IsNot Nothing Then
-                ILDrive.Images.Add(winIcon)
-                item.ImageIndex = ILDrive.Images.Count - 1
-            End If
+            ShowItemIcon(item, ILDrive, CurrentIcon(item.Text))
         Next
     End Sub
 

@@ -20,13 +20,7 @@ Public Class frmSystem
         ILSystemIcon.Images.Clear()
         For Each item As ListViewItem In livSystemIcon.Items
             Dim id() As String = item.Tag.ToString.Split(","c)
-            Dim iconInfo() As String = CurrentIcon(id)
-            Dim winIcon As Icon = MyClsIcon.ExtractIcons(Environment.ExpandEnvironmentVariables(iconInfo(0)), CInt(iconInfo(1)))
-            item.ImageIndex = -1
-            If winIcon IsNot Nothing Then
-                ILSystemIcon.Images.Add(winIcon)
-                item.ImageIndex = ILSystemIcon.Images.Count - 1
-            End If
+            ShowItemIcon(item, ILSystemIcon, CurrentIcon(id))
             If id(0) <> "" Then item.SubItems(1).Text = GetCUCLSIDName(id(0))
         Next
     End Sub
