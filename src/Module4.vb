@@ -49,13 +49,14 @@ Module Module4
 
     ''' <summary>
     ''' An icon counts as shown only when its value under NewStartPanel is 0. A missing value (read
-    ''' as -1), a missing key or any error reads as hidden.
+    ''' as -1), a missing key or any error reads as hidden, but for the recycle bin, which reads as
+    ''' shown unless its value is set.
     ''' </summary>
     Public Property DesktopIconShown(ByVal ClassID As String) As Boolean
         Get
             Try
                 If ClassID.ToLower = "{645FF040-5081-101B-9F08-00AA002F954E}".ToLower Then
-                    If Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel").GetValue(ClassID, -1) = 0 Then
+                    If Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel")?.GetValue(ClassID, 0) = 0 Then
                         Return True
                     End If
                 Else
@@ -71,13 +72,13 @@ Module Module4
         Set(ByVal Value As Boolean)
             Try
                 If Value = True Then
-                    Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel", True) _
+                    Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel") _
                         .SetValue(ClassID, 0, RegistryValueKind.DWord)
                 Else
                     ' Hiding writes 1 for this one class ID and deletes the value for all others.
                     ' Failed writes are swallowed, so the caller is never told.
                     If ClassID.ToLower = "{645FF040-5081-101B-9F08-00AA002F954E}".ToLower Then
-                        Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel", True) _
+                        Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel") _
                             .SetValue(ClassID, 1, RegistryValueKind.DWord)
                     Else
                         Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\NewStartPanel", True) _

@@ -57,15 +57,13 @@ Public Class frmFileType
                 ' Images are only ever appended, so the new icon is always at Count - 1.
                 livFileType.SelectedItems(0).ImageIndex = ILFileType.Images.Count - 1
 
+                ChangeIcon(livFileType.SelectedItems(0).SubItems(3).Text, livFileType.SelectedItems(0).SubItems(2).Text)
+                livFileType.SelectedItems(0).ForeColor = Color.Red
+                ' This is called directly to re-evaluate whether Restore should be enabled.
+                livFileType_SelectedIndexChanged(Nothing, Nothing)
+                MessageBox.Show(livFileType.SelectedItems(0).SubItems(1).Text & " icon changed successfully!", "Finish", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                RefreshDesktop()
             End If
-
-
-            ChangeIcon(livFileType.SelectedItems(0).SubItems(3).Text, livFileType.SelectedItems(0).SubItems(2).Text)
-            livFileType.SelectedItems(0).ForeColor = Color.Red
-            ' This is called directly to re-evaluate whether Restore should be enabled.
-            livFileType_SelectedIndexChanged(Nothing, Nothing)
-            MessageBox.Show(livFileType.SelectedItems(0).SubItems(1).Text & " icon changed successfully!", "Finish", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            RefreshDesktop()
         Catch ex As Exception
 
         End Try

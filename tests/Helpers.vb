@@ -40,9 +40,10 @@ Public MustInherit Class RegistryTest
 
     ''' <summary>
     ''' Answers the modal dialogs that open next, one answer each: an answer may fill the dialog in,
-    ''' and returns the caption of the button to press.
+    ''' and returns the caption of the button to press. Disposing the timer it returns drops the
+    ''' answers left.
     ''' </summary>
-    Protected Shared Sub Answer(ByVal ParamArray answers As Func(Of Form, String)())
+    Protected Shared Function Answer(ByVal ParamArray answers As Func(Of Form, String)()) As Timer
         Dim pending As New Queue(Of Func(Of Form, String))(answers)
         Dim answered As Form = Nothing
         Dim timer As New Timer With {.Interval = 50}
@@ -55,7 +56,8 @@ Public MustInherit Class RegistryTest
                                    AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
                                End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
 
     Protected Shared ReadOnly PressOK As Func(Of Form, String) = Function(dialog) "OK"
 

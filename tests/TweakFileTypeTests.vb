@@ -15,7 +15,7 @@ Public Class TweakFileTypeTests
             main.Show()
             Dim tweak As frmTweak = main.MdiChildren.OfType(Of frmTweak).Single
             Dim rows As List(Of ListViewItem) = tweak.livDesktopSystemIcon.Items.Cast(Of ListViewItem).ToList
-            Assert.Equal({True, False, False, False, False, False}, rows.Select(Function(row) row.Checked))
+            Assert.Equal({True, False, True, False, False, False}, rows.Select(Function(row) row.Checked))
             Assert.Equal(0, rows(0).ImageIndex)
             tweak.chkSelAll.Checked = True
             Assert.All(rows, Sub(row) Assert.True(row.Checked))
@@ -31,6 +31,7 @@ Public Class TweakFileTypeTests
 
     <Fact>
     Public Sub HidingTheRecycleBinWritesOneAndHidingAnotherDeletes()
+        Assert.True(DesktopIconShown(RecycleBin))
         Registry.CurrentUser.CreateSubKey(NewStartPanel).SetValue(Computer, 0)
         DesktopIconShown(RecycleBin) = False
         DesktopIconShown(Computer) = False
@@ -57,6 +58,11 @@ Public Class TweakFileTypeTests
             Dim row As ListViewItem = screen.livFileType.Items.Cast(Of ListViewItem).Single
             Assert.Equal("Compressed (zipped) Folder", row.SubItems(1).Text)
             row.Selected = True
+            ' Cancel changes nothing and reports nothing.
+            Dim unanswered As Timer = Answer(Function(dialog) "Cancel", PressOK)
+            screen.btnChange.PerformClick()
+            unanswered.Dispose()
+            Assert.NotEqual(Color.Red, row.ForeColor)
             Answer(PickIcon(1), PressOK)
             screen.btnChange.PerformClick()
             Assert.Equal(Fixture & ",1", Value(Registry.ClassesRoot, "zipfile\DefaultIcon"))
