@@ -215,11 +215,12 @@ Module Module2
         Try
             objRK = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\DriveIcons\" & Name.Chars(0) & "\DefaultIcon", True)
         Catch
+            objRK = Nothing
         End Try
         ' OpenSubKey returns Nothing for a missing key, so the key is created and then opened for
         ' writing.
         If objRK Is Nothing Then
-            objRK = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\DriveIcons\" & Name.Chars(0) & "\DefaultIcon")
+            Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\DriveIcons\" & Name.Chars(0) & "\DefaultIcon").Close()
             objRK = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\DriveIcons\" & Name.Chars(0) & "\DefaultIcon", True)
         End If
         objRK.SetValue("", iconFile & "," & iconIndex)
