@@ -67,13 +67,12 @@ Public Class ExplorerRepairTests
     End Sub
 
     <Fact>
-    Public Sub MissingCacheSizeThrowsAndIcoResetStopsAtAMissingKey()
+    Public Sub MissingCacheSizeThrowsAndIcoResetCreatesMissingKeys()
         Registry.LocalMachine.CreateSubKey(ExplorerKey)
         Assert.Throws(Of InvalidCastException)(Function() DesktopIconCache)
         Registry.ClassesRoot.CreateSubKey(".ico")
         Registry.ClassesRoot.CreateSubKey("icofile\Shell")
         RestoreIconThumbnail()
-        Assert.Equal("icofile", Value(Registry.ClassesRoot, ".ico"))
-        Assert.Null(Value(Registry.ClassesRoot, "icofile\Shell"))
+        Assert.Equal({"icofile", "Icon", "%1", "open"}, {".ico", "icofile", "icofile\DefaultIcon", "icofile\Shell"}.Select(Function(key) Value(Registry.ClassesRoot, key)))
     End Sub
 End Class
