@@ -19,6 +19,7 @@ Module Module5
             If keyName.StartsWith(".") Then
                 subKey = Registry.ClassesRoot.OpenSubKey(keyName)
                 DefaultValue = subKey.GetValue("", "").ToString
+                subKey.Close()
                 ' Extensions with no ProgID in their default value are skipped.
                 If DefaultValue <> "" Then
                     ' Any failure here drops only this extension, such as a missing DefaultIcon
