@@ -68,7 +68,7 @@ Module Module5
         SubKey = Registry.ClassesRoot.OpenSubKey(FileType)
         FriendlyName = SubKey.GetValue("FriendlyTypeName", "").ToString
         If FriendlyName <> "" Then
-            Dim StringAsString As String = ""
+            Dim ResourceString As String = ""
             If FriendlyName.StartsWith("@") Then FriendlyName = FriendlyName.Remove(0, 1)
             Dim FilenameStringResource As String
             'Check for existence of the index delimeter
@@ -85,11 +85,11 @@ Module Module5
             End If
             'Do we have a string resource file?
             If FilenameStringResource <> "" Then
-                StringAsString = VMPCL.GetResourceStringFromFile.GetResourceStringFromFile(FilenameStringResource, IndexSpecified)
+                ResourceString = VMPCL.GetResourceStringFromFile.GetResourceStringFromFile(FilenameStringResource, IndexSpecified)
 
-                If StringAsString <> "" Then
+                If ResourceString <> "" Then
                     'Return the string resource
-                    Return StringAsString
+                    Return ResourceString
                 Else
                     'No string resource; return the key
                     Return SubKey.GetValue("", "").ToString
