@@ -76,10 +76,10 @@ Module Module1
         ' Only the first two characters are used, so "C:\" and "C:" both give
         ' Win32_LogicalDisk='C:'. Fewer than two characters throws.
         strDrive = "Win32_LogicalDisk='" & strDrive.Substring(0, 2) & "'"
-        Dim Dri As New System.Management.ManagementObject(strDrive)
+        Dim Disk As New System.Management.ManagementObject(strDrive)
         ' A WMI number outside 0 to 6 does not fail. It comes back as an undefined DriveType
         ' value.
-        Return System.Enum.Parse(GetType(DriveType), Dri("DriveType").ToString)
+        Return System.Enum.Parse(GetType(DriveType), Disk("DriveType").ToString)
     End Function
 
 End Module
