@@ -48,7 +48,7 @@ Public Class frmFileType
 
                 winIcon = MyClsIcon.ExtractIcons(iconAddress, iconIndex)
                 ' This is kept in the same "path,index" form that splitPathIndex splits.
-                livFileType.SelectedItems(0).SubItems(2).Text = iconAddress & "," & CStr(iconIndex)
+                livFileType.SelectedItems(0).SubItems(2).Text = iconAddress & "," & iconIndex
                 ILFileType.Images.Add(winIcon)
 
                 Application.DoEvents()
